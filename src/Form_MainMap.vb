@@ -273,6 +273,51 @@ Partial Public Class Form_MainMap
         ToolStripStatusLabel3.Text = ""
     End Sub
 
+    ''' <summary>
+    ''' Shows the hovered cell, lets the selection follow the pointer while it is not locked, and
+    ''' runs the drag tools: 表示移動 scrolls, and the continuous and set tools edit each cell the
+    ''' pointer crosses with the left button held.
+    ''' </summary>
+    Private Sub PictureBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        ' The point grabbed for 表示移動: the picture is scrolled so that it stays under the pointer.
+        Static grab As System.Drawing.Point
+        If e.Button <> MouseButtons.Left Then grab = e.Location
+
+        Dim kx As Integer = (Math.Round(e.X / (Selected_Scale * 15) - 0.5))
+        Dim ky As Integer = (Math.Round(e.Y / (Selected_Scale * 15) - 0.5))
+        If kx < 0 Or kx > 29 Or ky < 0 Or ky > 29 Then Exit Sub
+
+        ToolStripStatusLabel3.Text = (Selected_Z + 1).ToString & "F  X:" & kx.ToString & " Y:" & ky.ToString
+
+        If SelectPointerStop Then Exit Sub
+        If kx <> Selected_X Or ky <> Selected_Y Then
+            Selected_X = kx
+            Selected_Y = ky
+            Form_Expand.ShowExpand()
+        End If
+
+        If e.Button <> MouseButtons.Left Then Exit Sub
+        Select Case Form_CommandSelect.selected_item
+            Case Form_CommandSelect.Kind.Hand
+                Panel1.AutoScrollPosition = New System.Drawing.Point(-Panel1.AutoScrollPosition.X + grab.X - e.X, -Panel1.AutoScrollPosition.Y + grab.Y - e.Y)
+                Exit Sub
+            Case Form_CommandSelect.Kind.RenzokuSetti
+                map.map(Selected_Z, kx, ky).textureNum(Selected_Way) = Form_Texture.SelectedTexture
+            Case Form_CommandSelect.Kind.DelRenzoku
+                map.map(Selected_Z, kx, ky).textureNum(Selected_Way) = -1
+            Case Form_CommandSelect.Kind.SetSetti
+                If Form_Set.Selected_Set = -1 Then Exit Sub
+                Form_Set.arSet(Form_Set.Selected_Set).textureNum.CopyTo(map.map(Selected_Z, kx, ky).textureNum, 0)
+            Case Form_CommandSelect.Kind.DelSet
+                For i As Integer = 0 To 5
+                    map.map(Selected_Z, kx, ky).textureNum(i) = -1
+                Next
+            Case Else
+                Exit Sub
+        End Select
+        ShowNearKoma(kx, ky)
+    End Sub
+
     Private Sub PictureBox1_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.MouseEnter
         Select Case Form_CommandSelect.selected_item
             Case Form_CommandSelect.Kind.Pointer
