@@ -87,7 +87,7 @@ Public Class Form_Texture
                     ' first empty slot and deleting packs slots forward to keep that true.
                     ListBox1.Items.Add(map.textures(i))
                     Try
-                        bmp = Bitmap.FromFile(map.MainFolder & "\" & map.textures(i))
+                        bmp = Bitmap.FromFile(IO.Path.Combine(map.MainFolder, map.textures(i)))
                         ' The whole source image is stretched into the 150x150 preview.
                         g.DrawImage(bmp, New RectangleF(0, 0, 150, 150), New RectangleF(0, 0, bmp.Width, bmp.Height), GraphicsUnit.Pixel)
                         If bmp IsNot Nothing Then
@@ -191,18 +191,18 @@ Public Class Form_Texture
         Dim item As String
 
         item = ListBox2.SelectedItem.ToString
-        item = map.MainFolder & "\" & item
+        item = IO.Path.Combine(map.MainFolder, item)
 
-        Process.Start(item)
+        OpenInDesktop(item)
 
     End Sub
     Private Sub 画像を開くToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 画像を開くToolStripMenuItem1.Click
         Dim item As String
 
         item = ListBox1.SelectedItem.ToString
-        item = map.MainFolder & "\" & item
+        item = IO.Path.Combine(map.MainFolder, item)
 
-        Process.Start(item)
+        OpenInDesktop(item)
     End Sub
 
     '指定されている物を削除

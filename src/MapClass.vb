@@ -21,6 +21,18 @@ Public Module MapModule
     ''' The open map. Nothing while no map is open.
     ''' </summary>
     Public map As MapClass
+
+    ''' <summary>
+    ''' Opens a file or folder in the desktop's viewer or file browser. Mono's shell execute does
+    ''' not hand a path to the desktop's opener, so there xdg-open is started with the path.
+    ''' </summary>
+    Public Sub OpenInDesktop(ByVal path As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & path & """")
+        Else
+            Process.Start(path)
+        End If
+    End Sub
 End Module
 
 ''' <summary>

@@ -216,7 +216,7 @@ Public Class MdiForm
 
     Private Sub フォルダを開くToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles フォルダを開くToolStripMenuItem.Click
         ' With no map open, the default folder from settings is opened instead.
-        If map Is Nothing Then Process.Start(My.Settings.DefaultPass) : Exit Sub
-        Process.Start(map.MainFolder)
+        If map Is Nothing Then OpenInDesktop(My.Settings.DefaultPass) : Exit Sub
+        OpenInDesktop(map.MainFolder)
     End Sub
 End Class
