@@ -93,7 +93,7 @@ Public Class Dialog_Program
         Dim cr As System.CodeDom.Compiler.CompilerResults
         cr = icc.CompileAssemblyFromSource(cp, TextBox1.Text)
 
-        If cr.Errors.Count > 0 Then
+        If cr.Errors.HasErrors Then
             Dim msg As String = "コンパイルエラー" & vbNewLine
             For Each er As System.CodeDom.Compiler.CompilerError In cr.Errors
                 msg &= "Line number " & er.Line & ", Error Number: " & er.ErrorNumber & ", '" & er.ErrorText & ";" & System.Environment.NewLine & System.Environment.NewLine
