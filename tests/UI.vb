@@ -127,6 +127,8 @@ Public Module UI
                End Sub)
         F.MdiForm.新規作成ToolStripMenuItem.PerformClick()
         AllAnswered()
+        ' The windows get painted, as they are before a user's next click.
+        Application.DoEvents()
         Return d
     End Function
 
@@ -144,3 +146,13 @@ Public Module UI
         Return CType(F.Form_MainMap.PictureBox1.Image, Bitmap).GetPixel(x, y)
     End Function
 End Module
+
+''' <summary>The tests start from the default settings, whatever an earlier run stored.</summary>
+<SetUpFixture()> Public Class DefaultSettings
+    <OneTimeSetUp()> Public Sub Reset()
+        Dim s As Global.DrawDungeonMapEditer.My.MySettings = Global.DrawDungeonMapEditer.My.MySettings.Default
+        For Each p As Configuration.SettingsProperty In s.Properties
+            s(p.Name) = ComponentModel.TypeDescriptor.GetConverter(p.PropertyType).ConvertFromInvariantString(CStr(p.DefaultValue))
+        Next
+    End Sub
+End Class
