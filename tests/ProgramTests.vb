@@ -95,6 +95,11 @@ Public Class ProgramTests
             p.TextBox1.Select(1, 1)
             p.切り取りToolStripMenuItem.PerformClick()
             Assert.AreEqual("ac", p.TextBox1.Text)
+            p.元に戻すToolStripMenuItem.PerformClick()
+            Assert.AreEqual("abc", p.TextBox1.Text)
+            p.TextBox1.Select(1, 1)
+            p.コピーToolStripMenuItem.PerformClick()
+            p.TextBox1.Text = "ac"
             p.TextBox1.Select(2, 0)
             p.貼り付けToolStripMenuItem.PerformClick()
             Assert.AreEqual("acb", p.TextBox1.Text)
