@@ -109,8 +109,7 @@ Public Class FileTests
     End Sub
 
     <Test()> Public Sub OpenFolderHandsTheMapFolderOrDefaultPassToTheOpener()
-        Dim log As String = Path.GetTempFileName()
-        Environment.SetEnvironmentVariable("XDG_OPEN_LOG", log)
+        Dim log As String = OpenerLog()
         Dim d As String = NewMap()
         F.MdiForm.フォルダを開くToolStripMenuItem.PerformClick()
         Assert.AreEqual(d & vbTab & "exists", OpenerLine(log, 1))
@@ -123,16 +122,6 @@ Public Class FileTests
         F.MdiForm.フォルダを開くToolStripMenuItem.PerformClick()
         Assert.AreEqual(d & vbTab & "exists", OpenerLine(log, 2))
     End Sub
-
-    ''' <summary>Waits for the n-th line that the stand-in xdg-open writes.</summary>
-    Public Shared Function OpenerLine(ByVal log As String, ByVal n As Integer) As String
-        For i As Integer = 1 To 100
-            Dim lines() As String = IO.File.ReadAllLines(log)
-            If lines.Length >= n Then Return lines(n - 1)
-            Threading.Thread.Sleep(50)
-        Next
-        Return Nothing
-    End Function
 
     <Test()> Public Sub WindowMenuBringsBackAClosedToolWindow()
         NewMap()

@@ -25,13 +25,12 @@ Public Class TextureTests
         F.Form_MainMap.MakeBitmap()
         Assert.AreEqual(Color.Blue.ToArgb(), Pixel(37, 37).ToArgb())
 
-        Dim log As String = Path.GetTempFileName()
-        Environment.SetEnvironmentVariable("XDG_OPEN_LOG", log)
+        Dim log As String = OpenerLog()
         t.画像を開くToolStripMenuItem1.PerformClick()
-        Assert.AreEqual(Path.Combine(folder, "blue.png") & vbTab & "exists", FileTests.OpenerLine(log, 1))
+        Assert.AreEqual(Path.Combine(folder, "blue.png") & vbTab & "exists", OpenerLine(log, 1))
         t.ListBox2.SelectedItem = "red.png"
         t.画像を開くToolStripMenuItem.PerformClick()
-        Assert.AreEqual(Path.Combine(folder, "red.png") & vbTab & "exists", FileTests.OpenerLine(log, 2))
+        Assert.AreEqual(Path.Combine(folder, "red.png") & vbTab & "exists", OpenerLine(log, 2))
 
         ' 更新 lists an image that came into the folder.
         File.Copy(Path.Combine(folder, "red.png"), Path.Combine(folder, "green.bmp"))

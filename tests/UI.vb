@@ -142,6 +142,23 @@ Public Module UI
         t.ListBox1.SelectedIndex = n
     End Sub
 
+    ''' <summary>A new, empty log for the stand-in xdg-open.</summary>
+    Public Function OpenerLog() As String
+        Dim log As String = Path.GetTempFileName()
+        Environment.SetEnvironmentVariable("XDG_OPEN_LOG", log)
+        Return log
+    End Function
+
+    ''' <summary>Waits for the n-th line that the stand-in xdg-open writes.</summary>
+    Public Function OpenerLine(ByVal log As String, ByVal n As Integer) As String
+        For i As Integer = 1 To 100
+            Dim lines() As String = IO.File.ReadAllLines(log)
+            If lines.Length >= n Then Return lines(n - 1)
+            Threading.Thread.Sleep(50)
+        Next
+        Return Nothing
+    End Function
+
     Public Function Pixel(ByVal x As Integer, ByVal y As Integer) As Color
         Return CType(F.Form_MainMap.PictureBox1.Image, Bitmap).GetPixel(x, y)
     End Function
