@@ -35,7 +35,7 @@ Public Class Dialog_Program
     End Sub
 
     Private Sub 貼り付けToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 貼り付けToolStripMenuItem.Click
-        If Clipboard.GetDataObject.GetDataPresent(DataFormats.Text) Then TextBox1.Paste()
+        If Clipboard.ContainsText() Then TextBox1.Paste()
     End Sub
 
     Private Sub Dialog_Program_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -65,7 +65,7 @@ Public Class Dialog_Program
     Public Sub Sunipet(ByVal suni As String)
 
         Dim copyed As String = ""
-        If System.Windows.Forms.Clipboard.GetDataObject.GetDataPresent(DataFormats.Text) Then
+        If System.Windows.Forms.Clipboard.ContainsText() Then
             copyed = Clipboard.GetText()
         End If
 

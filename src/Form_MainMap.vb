@@ -281,6 +281,7 @@ Partial Public Class Form_MainMap
     Private Sub PictureBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         ' The point grabbed for 表示移動: the picture is scrolled so that it stays under the pointer.
         Static grab As System.Drawing.Point
+        If map Is Nothing Then Exit Sub
         If e.Button <> MouseButtons.Left Then grab = e.Location
 
         Dim kx As Integer = (Math.Round(e.X / (Selected_Scale * 15) - 0.5))

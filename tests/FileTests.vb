@@ -17,7 +17,7 @@ Public Class FileTests
         Assert.IsTrue(F.MdiForm.保存ToolStripMenuItem.Enabled)
     End Sub
 
-    <Test()> Public Sub NewMapWithEmptyNameStaysThenCancelLeavesNoMap()
+    <Test()> Public Sub NewMapWithEmptyNameStaysThenCancelLeavesNoMapAndKeepsRunning()
         NewMap()
         Dim kept As MapClass = map
         ' Cancel at the discard prompt keeps the open map.
@@ -40,6 +40,9 @@ Public Class FileTests
         Assert.IsNull(map)
         Assert.IsFalse(F.MdiForm.保存ToolStripMenuItem.Enabled)
         Assert.IsFalse(F.Form_MainMap.Visible)
+        ' Mono still hands the hidden map a queued mouse move; the program goes on running.
+        Mouse(F.Form_MainMap.PictureBox1, "OnMouseMove", 12 * 15 + 7, 13 * 15 + 7)
+        Assert.IsTrue(F.MdiForm.Visible)
     End Sub
 
     <Test()> Public Sub SaveAsThenSaveThenOpenBringsBackTheMap()

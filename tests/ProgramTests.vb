@@ -88,6 +88,21 @@ Public Class ProgramTests
         End Using
     End Sub
 
+    <Test()> Public Sub SnippetAndPasteFromAnEmptyClipboard()
+        Using p As New Dialog_Program
+            p.Show()
+            Clipboard.Clear()
+            p.TextBox1.Text = "ab"
+            p.TextBox1.Select(1, 0)
+            p.貼り付けToolStripMenuItem.PerformClick()
+            Assert.AreEqual("ab", p.TextBox1.Text)
+            p.Y軸方向XPToolStripMenuItem.PerformClick()
+            StringAssert.StartsWith("a" & vbNewLine & "  if(way==XP){", p.TextBox1.Text)
+            StringAssert.EndsWith("}b", p.TextBox1.Text)
+            Assert.IsFalse(Clipboard.ContainsText(), "the clipboard is left empty")
+        End Using
+    End Sub
+
     <Test()> Public Sub EditMenusSnippetsHelpAndScriptFiles()
         Using p As New Dialog_Program
             p.Show()
