@@ -124,6 +124,7 @@ Public Class Dialog_Program
         ' The current text is compiled again here, so Run uses the text as it is now, not as it
         ' was when Compile was pressed.
         cr = icc.CompileAssemblyFromSource(cp, TextBox1.Text)
+        If cr.Errors.HasErrors Then MsgBox("コンパイルエラー") : Button2.Enabled = False : Exit Sub
 
         'アセンブリ作成
         Dim asm As System.Reflection.Assembly = cr.CompiledAssembly

@@ -136,10 +136,15 @@ Public Class Form_Set
         arSet.Clear()
         If ex Then
             Dim s As New XmlSerializer(GetType(List(Of set_koma)))
-            Dim reader As New StreamReader(map.MainFolder & "\" & map.DungeonName & "_set.xml")
-            ' This puts a new list in arSet instead of filling the old one.
-            arSet = CType(s.Deserialize(reader), List(Of set_koma))
-            reader.Close()
+            Using reader As New StreamReader(map.MainFolder & "\" & map.DungeonName & "_set.xml")
+                ' This puts a new list in arSet instead of filling the old one. A file that can't
+                ' be read is reported and leaves the list empty.
+                Try
+                    arSet = CType(s.Deserialize(reader), List(Of set_koma))
+                Catch err As InvalidOperationException
+                    MsgBox(err.Message, MsgBoxStyle.Critical)
+                End Try
+            End Using
         End If
         ListRemake()
     End Sub

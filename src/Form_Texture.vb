@@ -47,7 +47,7 @@ Public Class Form_Texture
 
         For Each s In System.IO.Directory.GetFiles(map.MainFolder, "*.*")
 
-            If ".bmp|.png|.jpg|.gif|.dds".IndexOf(System.IO.Path.GetExtension(s).ToLower) > -1 Then
+            If Array.IndexOf(".bmp|.png|.jpg|.gif|.dds".Split("|"c), System.IO.Path.GetExtension(s).ToLower) > -1 Then
                 s2 = System.IO.Path.GetFileName(s)
 
                 ListBox2.Items.Add(s2)
@@ -94,7 +94,7 @@ Public Class Form_Texture
                             bmp.Dispose()
                             bmp = Nothing
                         End If
-                    Catch ex As OutOfMemoryException
+                    Catch ex As Exception
                         g.FillRectangle(Brushes.Black, 0, 0, 150, 150)
                         g.DrawString("Ｘ", New Font("Arial", 60), Brushes.White, 30, 30)
                         g.DrawString("表示できない", New Font("Arial", 18), Brushes.White, 10, 120)
@@ -126,6 +126,7 @@ Public Class Form_Texture
         Dim num As Integer
         Dim i As Integer
 
+        If ListBox2.SelectedItem Is Nothing Then Exit Sub
         sSelectItem = ListBox2.SelectedItem.ToString
 
         num = -1
@@ -190,6 +191,7 @@ Public Class Form_Texture
     Private Sub 画像を開くToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 画像を開くToolStripMenuItem.Click
         Dim item As String
 
+        If ListBox2.SelectedItem Is Nothing Then Exit Sub
         item = ListBox2.SelectedItem.ToString
         item = IO.Path.Combine(map.MainFolder, item)
 
@@ -199,6 +201,7 @@ Public Class Form_Texture
     Private Sub 画像を開くToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 画像を開くToolStripMenuItem1.Click
         Dim item As String
 
+        If ListBox1.SelectedItem Is Nothing Then Exit Sub
         item = ListBox1.SelectedItem.ToString
         item = IO.Path.Combine(map.MainFolder, item)
 
@@ -214,6 +217,7 @@ Public Class Form_Texture
         Dim s As set_koma
         Dim un As Integer
 
+        If ListBox1.SelectedIndex < 0 Then Exit Sub
         If MsgBox("警告：テクスチャを削除します。", MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2) <> MsgBoxResult.Ok Then
             Exit Sub
         End If
@@ -278,6 +282,7 @@ Public Class Form_Texture
         For un = sel To 48
             map.textures(un) = map.textures(un + 1)
         Next
+        map.textures(49) = ""
 
         ' Texture numbers changed, so the previews, the main map and the set list are all rebuilt.
         ListMaked()
@@ -301,6 +306,7 @@ Public Class Form_Texture
         Dim num As Integer
 
 
+        If ListBox1.SelectedIndex < 0 Then Exit Sub
         If MsgBox("警告：テクスチャを新規テクスチャで置換します。" & vbCrLf & _
                   "下のリストボックスに選択されているものと置き換えられます。", _
                   MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2) <> MsgBoxResult.Ok _
@@ -324,8 +330,7 @@ Public Class Form_Texture
                 If s.textureNum(k) = sel Then setuse = setuse + 1
             Next
         Next
-        ' This check runs after counting, so the counts above may use sel = -1 when nothing is
-        ' selected.
+        ' This check runs after counting.
         If ListBox2.SelectedIndex = -1 Then
             MsgBox("下のリストボックスで選択項目がありません。", MsgBoxStyle.Critical)
             Exit Sub
@@ -342,7 +347,7 @@ Public Class Form_Texture
         num = sel       '上書き
         overlap = False '重複
         For i = 0 To map.textures.GetUpperBound(0)
-            If map.textures(i) = selectName Then
+            If map.textures(i) = selectName AndAlso i <> sel Then
                 ' The OR of AbortRetryIgnore (2) and OkCancel (1) is 3, which is YesNoCancel, so
                 ' the results are Yes, No or Cancel. DefaultButton3 makes Cancel the default.
                 ' Choosing Yes keeps scanning and may prompt again for a later duplicate.
@@ -406,6 +411,7 @@ Public Class Form_Texture
             For un = sel To 48
                 map.textures(un) = map.textures(un + 1)
             Next
+            map.textures(49) = ""
         Else
             ' Only the file name changes, so every existing use of the slot now shows the new
             ' image.

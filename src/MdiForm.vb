@@ -19,8 +19,13 @@ Public Class MdiForm
             ok = Dialog_First.ShowDialog() = Windows.Forms.DialogResult.OK
         Else
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                map.Load(OpenFileDialog1.FileName)
-                ok = True
+                ' A file that can't be read is reported and handled like a cancelled dialog.
+                Try
+                    map.Load(OpenFileDialog1.FileName)
+                    ok = True
+                Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.Critical)
+                End Try
             End If
         End If
 

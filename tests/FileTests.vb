@@ -77,6 +77,27 @@ Public Class FileTests
         CollectionAssert.AreEqual({"red.png", "blue.png"}, F.Form_Texture.ListBox1.Items)
         Assert.AreEqual(1, F.Form_Set.arSet.Count)
         CollectionAssert.AreEqual({0, 1, -1, -1, 1, 0}, F.Form_Set.arSet(0).textureNum)
+
+        ' A set file that can't be read is reported, and the map opens without sets.
+        IO.File.WriteAllText(Path.Combine(d, "dungeon_set.xml"), "<broken")
+        Answer("OK")
+        Answer("Open", file)
+        Answer("OK")
+        F.MdiForm.ファイルを開くToolStripMenuItem.PerformClick()
+        AllAnswered()
+        Assert.AreEqual(1, map.map(1, 2, 3).textureNum(komaway.ZP))
+        Assert.AreEqual(0, F.Form_Set.arSet.Count)
+
+        ' A map file that can't be read is reported and leaves no map open.
+        IO.File.WriteAllText(file, "broken")
+        Answer("OK")
+        Answer("Open", file)
+        Answer("OK")
+        F.MdiForm.ファイルを開くToolStripMenuItem.PerformClick()
+        AllAnswered()
+        Assert.IsNull(map)
+        Assert.IsFalse(F.MdiForm.保存ToolStripMenuItem.Enabled)
+        Assert.IsFalse(F.Form_MainMap.Visible)
     End Sub
 
     <Test()> Public Sub LoadNamesTheMapAfterTheFileWithoutItsLastExtension()

@@ -85,6 +85,16 @@ Public Class ProgramTests
             p.クリアToolStripMenuItem.PerformClick()
             p.Button1.PerformClick()
             Assert.IsTrue(p.Button2.Enabled)
+
+            ' 実行 compiles the text as it is now; an edit that broke it is reported, not run.
+            p.TextBox1.Text = "public class MainClass { int x = ; }"
+            Answer("OK")
+            Answer("OK")
+            Seen.Clear()
+            p.Button2.PerformClick()
+            AllAnswered()
+            StringAssert.StartsWith("コンパイルエラー", Seen(1))
+            Assert.IsFalse(p.Button2.Enabled)
         End Using
     End Sub
 

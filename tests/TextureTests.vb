@@ -36,6 +36,34 @@ Public Class TextureTests
         File.Copy(Path.Combine(folder, "red.png"), Path.Combine(folder, "green.bmp"))
         t.更新ToolStripMenuItem.PerformClick()
         Assert.AreEqual(3, t.ListBox2.Items.Count)
+
+        ' A registered image that is gone from the folder gets the 表示できない preview.
+        File.Delete(Path.Combine(folder, "red.png"))
+        t.ListBox2.SelectedItem = "green.bmp"
+        Mouse(t.ListBox2, "OnDoubleClick", 0, 0)
+        CollectionAssert.AreEqual({"red.png", "blue.png", "green.bmp"}, t.ListBox1.Items)
+        Assert.AreEqual(Color.Black.ToArgb(), t.tex_sample(0).GetPixel(1, 1).ToArgb())
+    End Sub
+
+    <Test()> Public Sub ListCommandsWithNoRowSelectedDoNothing()
+        AddTextures(0)
+        map.map(0, 1, 1).textureNum(komaway.Floor) = 1
+        t.ListBox1.SelectedIndex = -1
+        t.ListBox2.SelectedIndex = -1
+        Dim log As String = OpenerLog()
+        Mouse(t.ListBox2, "OnDoubleClick", 0, 0)
+        t.画像を開くToolStripMenuItem.PerformClick()
+        t.画像を開くToolStripMenuItem1.PerformClick()
+        t.ListBox2.SelectedItem = "red.png"
+        For i As Integer = 1 To 3
+            Answer("No|OK")
+        Next
+        t.削除ToolStripMenuItem.PerformClick()
+        t.置換ToolStripMenuItem.PerformClick()
+        Assert.AreEqual(3, Unanswered(), "no window opened")
+        CollectionAssert.AreEqual({"red.png", "blue.png"}, t.ListBox1.Items)
+        Assert.AreEqual(1, map.map(0, 1, 1).textureNum(komaway.Floor))
+        Assert.AreEqual(0, File.ReadAllLines(log).Length)
     End Sub
 
     <Test()> Public Sub DeleteClearsItsUsesAndMovesTheHigherNumbersDown()
@@ -98,5 +126,15 @@ Public Class TextureTests
         Assert.AreEqual(0, map.map(0, 4, 4).textureNum(komaway.Floor))
         Assert.AreEqual(0, map.map(0, 5, 5).textureNum(komaway.Floor))
         CollectionAssert.AreEqual({0, 0, -1, -1, -1, -1}, F.Form_Set.arSet(0).textureNum)
+
+        ' Replacing slot 0 with the file it holds asks about no duplicate and keeps the slot.
+        For i As Integer = 1 To 4
+            Answer("No|OK")
+        Next
+        t.ListBox1.SelectedIndex = 0
+        t.置換ToolStripMenuItem.PerformClick()
+        Assert.AreEqual(1, Unanswered())
+        CollectionAssert.AreEqual({"red.png"}, t.ListBox1.Items)
+        Assert.AreEqual(0, map.map(0, 5, 5).textureNum(komaway.Floor))
     End Sub
 End Class

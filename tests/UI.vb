@@ -20,7 +20,10 @@ Public Module UI
         End Get
     End Property
 
-    ''' <summary>Clicks the button with this text, after typing text into the first text field.</summary>
+    ''' <summary>
+    ''' Clicks the button with this text (or with one of the texts "No|OK"), after typing text into
+    ''' the first text field.
+    ''' </summary>
     Public Sub Answer(ByVal button As String, Optional ByVal text As String = Nothing)
         Answer(Sub(w)
                    If text IsNot Nothing Then
@@ -29,7 +32,7 @@ Public Module UI
                        Next
                    End If
                    For Each c As Control In AllControls(w)
-                       If TypeOf c Is Button AndAlso c.Text = button AndAlso c.Visible Then CType(c, Button).PerformClick() : Exit For
+                       If TypeOf c Is Button AndAlso Array.IndexOf(button.Split("|"c), c.Text) > -1 AndAlso c.Visible Then CType(c, Button).PerformClick() : Exit For
                    Next
                End Sub)
     End Sub
@@ -72,13 +75,17 @@ Public Module UI
         Return l
     End Function
 
-    ''' <summary>Fails when an answer was queued but no window came to take it.</summary>
-    Public Sub AllAnswered()
+    ''' <summary>Drops the answers that no window came to take, and returns how many there were.</summary>
+    Public Function Unanswered() As Integer
         Ticker.Stop()
-        Dim left As Integer = answers.Count
+        Unanswered = answers.Count
         answers.Clear()
         last = Nothing
-        Assert.AreEqual(0, left, "windows that never opened")
+    End Function
+
+    ''' <summary>Fails when an answer was queued but no window came to take it.</summary>
+    Public Sub AllAnswered()
+        Assert.AreEqual(0, Unanswered(), "windows that never opened")
     End Sub
 
     ''' <summary>Raises a control's mouse event (OnMouseMove, OnMouseClick, ...) as a user would.</summary>
