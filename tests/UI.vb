@@ -144,7 +144,7 @@ Public Module UI
         Dim t As Form_Texture = F.Form_Texture
         For Each name As String In {"red.png", "blue.png"}
             t.ListBox2.SelectedItem = name
-            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(t.ListBox2, New Object() {EventArgs.Empty})
+            Mouse(t.ListBox2, "OnDoubleClick", 0, 0)
         Next
         t.ListBox1.SelectedIndex = n
     End Sub
