@@ -40,7 +40,7 @@ Public Class Form_CommandSelect
         ' The event also fires when the old item is deselected and nothing is selected yet. That
         ' pass does nothing.
         If ListView1.SelectedItems.Count > 0 Then
-            If ListView1.SelectedItems(0).Index <> Kind.Pointer AndAlso ListView1.SelectedItems(0).Index <> Kind.Hand AndAlso ListView1.SelectedItems(0).Index <> Kind.HouiSetti AndAlso ListView1.SelectedItems(0).Index <> Kind.SetSetti AndAlso ListView1.SelectedItems(0).Index <> Kind.DelSet AndAlso ListView1.SelectedItems(0).Index <> Kind.KaidanSet AndAlso ListView1.SelectedItems(0).Index <> Kind.EventSet AndAlso ListView1.SelectedItems(0).Index <> Kind.DelObject AndAlso ListView1.SelectedItems(0).Index <> Kind.CanMove AndAlso Form_MainMap.Selected_Way = komaway.Keisya Then
+            If ListView1.SelectedItems(0).Index <> Kind.Pointer AndAlso ListView1.SelectedItems(0).Index <> Kind.Hand AndAlso ListView1.SelectedItems(0).Index <> Kind.HouiSetti AndAlso ListView1.SelectedItems(0).Index <> Kind.SetSetti AndAlso ListView1.SelectedItems(0).Index <> Kind.DelSet AndAlso ListView1.SelectedItems(0).Index <> Kind.KaidanSet AndAlso ListView1.SelectedItems(0).Index <> Kind.EventSet AndAlso ListView1.SelectedItems(0).Index <> Kind.DelObject AndAlso ListView1.SelectedItems(0).Index <> Kind.CanMove AndAlso Form_MainMap.Selected_Way = komaway.Tokusyuhoui Then
                 Form_MainMap.床ToolStripMenuItem.Enabled = True
                 Form_MainMap.床ToolStripMenuItem.PerformClick()
             End If

@@ -233,10 +233,10 @@ Public Class Form_Expand
                 End If
             End If
 
-            ' The main map cell is redrawn. With Keisya, the four neighbours are redrawn too, kept
-            ' within 0 to 29.
+            ' The main map cell is redrawn. In the surround view, the four neighbours are redrawn too,
+            ' kept within 0 to 29.
             Form_MainMap.ShowAKoma(Form_MainMap.Selected_X, Form_MainMap.Selected_Y)
-            If Form_MainMap.Selected_Way = komaway.Keisya Then
+            If Form_MainMap.Selected_Way = komaway.Tokusyuhoui Then
                 If Form_MainMap.Selected_X > 0 Then
                     Form_MainMap.ShowAKoma(Form_MainMap.Selected_X - 1, Form_MainMap.Selected_Y)
                 End If

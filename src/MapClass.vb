@@ -3,7 +3,7 @@ Imports System.Runtime.Serialization.Formatters.Binary
 
 ''' <summary>
 ''' The six faces of a cell, in the order of textureNum and of the constants in the C# scripts.
-''' Tokusyuhoui (also called Keisya) is the surround view, not a face.
+''' Tokusyuhoui is the surround view, not a face.
 ''' </summary>
 Public Enum komaway
     Floor = 0
@@ -13,7 +13,6 @@ Public Enum komaway
     ZM = 4
     Ceil = 5
     Tokusyuhoui = 6
-    Keisya = 6
 End Enum
 
 Public Module MapModule
