@@ -348,13 +348,11 @@ Public Class Form_Texture
         overlap = False '重複
         For i = 0 To map.textures.GetUpperBound(0)
             If map.textures(i) = selectName AndAlso i <> sel Then
-                ' The OR of AbortRetryIgnore (2) and OkCancel (1) is 3, which is YesNoCancel, so
-                ' the results are Yes, No or Cancel. DefaultButton3 makes Cancel the default.
                 ' Choosing Yes keeps scanning and may prompt again for a later duplicate.
                 Select Case MsgBox("テクスチャ番号「" & i.ToString & "」に同じテクスチャが登録されています。" & vbCrLf & _
                           "重複して登録しますか？　それとも現在のテクスチャを発見した番号で上書きしますか？" & vbCrLf & _
                           "[はい]重複して登録します  [いいえ]発見したテクスチャとマージ（一緒に）します　[キャンセル]キャンセルします", _
-                          MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Information Or MsgBoxStyle.OkCancel Or MsgBoxStyle.DefaultButton3)
+                          MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Information Or MsgBoxStyle.DefaultButton3)
 
                     Case MsgBoxResult.Yes
                         num = sel '上書き

@@ -204,9 +204,7 @@ Public Class MdiForm
         ' is cancelled.
         My.Settings.Window_MAIN = New Rectangle(Me.Location, Me.Size)
         If map IsNot Nothing Then
-            ' 3 + 64 + 512 is YesNoCancel with the information icon and the third button, Cancel,
-            ' as the default.
-            Dim ms As MsgBoxResult = MsgBox("終了する前に現在編集中のMAPを保存しますか？", 3 + 64 + 512)
+            Dim ms As MsgBoxResult = MsgBox("終了する前に現在編集中のMAPを保存しますか？", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Information Or MsgBoxStyle.DefaultButton3)
             Select Case ms
                 Case MsgBoxResult.Cancel
                     ' Cancel keeps the editor open with the map unsaved.
