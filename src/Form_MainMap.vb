@@ -190,41 +190,41 @@ Partial Public Class Form_MainMap
         Dim size As Single = 15 * Selected_Scale
         g.FillRectangle(Brushes.WhiteSmoke, kx * size, ky * size, size, size)
 
-        If map.map(Selected_Z, kx, ky).textureNum(0) >= 0 Then
-            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z, kx, ky).textureNum(0)), New System.Drawing.Rectangle(kx * size + size / 7, ky * size + size / 7, size * 5 / 7, size * 5 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
-        ElseIf Selected_Z > 0 AndAlso map.map(Selected_Z - 1, kx, ky).textureNum(5) >= 0 Then
-            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z - 1, kx, ky).textureNum(5)), New System.Drawing.Rectangle(kx * size + size / 7, ky * size + size / 7, size * 5 / 7, size * 5 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
+        If map.map(Selected_Z, kx, ky).textureNum(komaway.Floor) >= 0 Then
+            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z, kx, ky).textureNum(komaway.Floor)), New System.Drawing.Rectangle(kx * size + size / 7, ky * size + size / 7, size * 5 / 7, size * 5 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
+        ElseIf Selected_Z > 0 AndAlso map.map(Selected_Z - 1, kx, ky).textureNum(komaway.Ceil) >= 0 Then
+            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z - 1, kx, ky).textureNum(komaway.Ceil)), New System.Drawing.Rectangle(kx * size + size / 7, ky * size + size / 7, size * 5 / 7, size * 5 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
             g.DrawLine(New Pen(Color.FromArgb(50, 255, 50, 0), Selected_Scale * 2), CSng(kx * size + size / 7), CSng(ky * size + size * 6 / 7), CSng(kx * size + size * 6 / 7), CSng(ky * size + size / 7))
             If map.map(Selected_Z - 1, kx, ky).onStep > 0 Then
                 g.DrawLine(New Pen(Color.FromArgb(50, 255, 50, 0), Selected_Scale * 2), CSng(kx * size + size / 7), CSng(ky * size + size / 7), CSng(kx * size + size * 6 / 7), CSng(ky * size + size * 6 / 7))
             End If
         End If
 
-        If map.map(Selected_Z, kx, ky).textureNum(3) >= 0 Then
-            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z, kx, ky).textureNum(3)), New System.Drawing.Rectangle(kx * size + size * 6 / 7, ky * size + size / 7, size / 7, size * 5 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
-        ElseIf kx < 29 AndAlso map.map(Selected_Z, kx + 1, ky).textureNum(4) >= 0 Then
-            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z, kx + 1, ky).textureNum(4)), New System.Drawing.Rectangle(kx * size + size * 6 / 7, ky * size + size / 7, size / 7, size * 5 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
+        If map.map(Selected_Z, kx, ky).textureNum(komaway.ZP) >= 0 Then
+            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z, kx, ky).textureNum(komaway.ZP)), New System.Drawing.Rectangle(kx * size + size * 6 / 7, ky * size + size / 7, size / 7, size * 5 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
+        ElseIf kx < 29 AndAlso map.map(Selected_Z, kx + 1, ky).textureNum(komaway.ZM) >= 0 Then
+            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z, kx + 1, ky).textureNum(komaway.ZM)), New System.Drawing.Rectangle(kx * size + size * 6 / 7, ky * size + size / 7, size / 7, size * 5 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
             g.DrawLine(New Pen(Color.FromArgb(50, 255, 50, 0), Selected_Scale / 2), CSng(kx * size + size * 6 / 7), CSng(ky * size + size * 6 / 7), CSng(kx * size + size * 7 / 7), CSng(ky * size + size / 7))
         End If
 
-        If map.map(Selected_Z, kx, ky).textureNum(4) >= 0 Then
-            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z, kx, ky).textureNum(4)), New System.Drawing.Rectangle(kx * size + size * 0 / 7, ky * size + size / 7, size / 7, size * 5 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
-        ElseIf kx > 0 AndAlso map.map(Selected_Z, kx - 1, ky).textureNum(3) >= 0 Then
-            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z, kx - 1, ky).textureNum(3)), New System.Drawing.Rectangle(kx * size + size * 0 / 7, ky * size + size / 7, size / 7, size * 5 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
+        If map.map(Selected_Z, kx, ky).textureNum(komaway.ZM) >= 0 Then
+            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z, kx, ky).textureNum(komaway.ZM)), New System.Drawing.Rectangle(kx * size + size * 0 / 7, ky * size + size / 7, size / 7, size * 5 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
+        ElseIf kx > 0 AndAlso map.map(Selected_Z, kx - 1, ky).textureNum(komaway.ZP) >= 0 Then
+            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z, kx - 1, ky).textureNum(komaway.ZP)), New System.Drawing.Rectangle(kx * size + size * 0 / 7, ky * size + size / 7, size / 7, size * 5 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
             g.DrawLine(New Pen(Color.FromArgb(50, 255, 50, 0), Selected_Scale / 2), CSng(kx * size + size * 0 / 7), CSng(ky * size + size * 6 / 7), CSng(kx * size + size * 1 / 7), CSng(ky * size + size / 7))
         End If
 
-        If map.map(Selected_Z, kx, ky).textureNum(1) >= 0 Then
-            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z, kx, ky).textureNum(1)), New System.Drawing.Rectangle(kx * size + size * 1 / 7, ky * size + size * 6 / 7, size * 5 / 7, size * 1 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
-        ElseIf ky < 29 AndAlso map.map(Selected_Z, kx, ky + 1).textureNum(2) >= 0 Then
-            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z, kx, ky + 1).textureNum(2)), New System.Drawing.Rectangle(kx * size + size * 1 / 7, ky * size + size * 6 / 7, size * 5 / 7, size * 1 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
+        If map.map(Selected_Z, kx, ky).textureNum(komaway.XP) >= 0 Then
+            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z, kx, ky).textureNum(komaway.XP)), New System.Drawing.Rectangle(kx * size + size * 1 / 7, ky * size + size * 6 / 7, size * 5 / 7, size * 1 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
+        ElseIf ky < 29 AndAlso map.map(Selected_Z, kx, ky + 1).textureNum(komaway.XM) >= 0 Then
+            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z, kx, ky + 1).textureNum(komaway.XM)), New System.Drawing.Rectangle(kx * size + size * 1 / 7, ky * size + size * 6 / 7, size * 5 / 7, size * 1 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
             g.DrawLine(New Pen(Color.FromArgb(50, 255, 50, 0), Selected_Scale / 2), CSng(kx * size + size * 1 / 7), CSng(ky * size + size * 7 / 7), CSng(kx * size + size * 6 / 7), CSng(ky * size + size * 6 / 7))
         End If
 
-        If map.map(Selected_Z, kx, ky).textureNum(2) >= 0 Then
-            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z, kx, ky).textureNum(2)), New System.Drawing.Rectangle(kx * size + size / 7, ky * size + size * 0 / 7, size * 5 / 7, size * 1 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
-        ElseIf ky > 0 AndAlso map.map(Selected_Z, kx, ky - 1).textureNum(1) >= 0 Then
-            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z, kx, ky - 1).textureNum(1)), New System.Drawing.Rectangle(kx * size + size / 7, ky * size + size * 0 / 7, size * 5 / 7, size * 1 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
+        If map.map(Selected_Z, kx, ky).textureNum(komaway.XM) >= 0 Then
+            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z, kx, ky).textureNum(komaway.XM)), New System.Drawing.Rectangle(kx * size + size / 7, ky * size + size * 0 / 7, size * 5 / 7, size * 1 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
+        ElseIf ky > 0 AndAlso map.map(Selected_Z, kx, ky - 1).textureNum(komaway.XP) >= 0 Then
+            g.DrawImage(Form_Texture.tex_sample(map.map(Selected_Z, kx, ky - 1).textureNum(komaway.XP)), New System.Drawing.Rectangle(kx * size + size / 7, ky * size + size * 0 / 7, size * 5 / 7, size * 1 / 7), New System.Drawing.Rectangle(0, 0, 150, 150), System.Drawing.GraphicsUnit.Pixel)
             g.DrawLine(New Pen(Color.FromArgb(50, 255, 50, 0), Selected_Scale / 2), CSng(kx * size + size * 1 / 7), CSng(ky * size + size * 1 / 7), CSng(kx * size + size * 6 / 7), CSng(ky * size + size * 0 / 7))
         End If
 
@@ -705,19 +705,19 @@ Partial Public Class Form_MainMap
                 ' neighbour outside 0..29, and that return is what stops kx + 1 = 30 from indexing
                 ' the map. A missing floor texture still counts as walkable when the floor below
                 ' has a ceiling texture. On floor 0 there is nothing below.
-                If map.map(Selected_Z, kx + 1, ky).textureNum(0) = -1 AndAlso (Selected_Z <= 0 OrElse map.map(Selected_Z - 1, kx + 1, ky).textureNum(5) = -1) Then Return False
+                If map.map(Selected_Z, kx + 1, ky).textureNum(komaway.Floor) = -1 AndAlso (Selected_Z <= 0 OrElse map.map(Selected_Z - 1, kx + 1, ky).textureNum(komaway.Ceil) = -1) Then Return False
                 Return True
             Case komaway.ZM
                 If Not (prCanMoveCheck2(kx, ky, komaway.ZM) And prCanMoveCheck2(kx - 1, ky, komaway.ZP)) Then Return False
-                If map.map(Selected_Z, kx - 1, ky).textureNum(0) = -1 AndAlso (Selected_Z <= 0 OrElse map.map(Selected_Z - 1, kx - 1, ky).textureNum(5) = -1) Then Return False
+                If map.map(Selected_Z, kx - 1, ky).textureNum(komaway.Floor) = -1 AndAlso (Selected_Z <= 0 OrElse map.map(Selected_Z - 1, kx - 1, ky).textureNum(komaway.Ceil) = -1) Then Return False
                 Return True
             Case komaway.XP
                 If Not (prCanMoveCheck2(kx, ky, komaway.XP) And prCanMoveCheck2(kx, ky + 1, komaway.XM)) Then Return False
-                If map.map(Selected_Z, kx, ky + 1).textureNum(0) = -1 AndAlso (Selected_Z <= 0 OrElse map.map(Selected_Z - 1, kx, ky + 1).textureNum(5) = -1) Then Return False
+                If map.map(Selected_Z, kx, ky + 1).textureNum(komaway.Floor) = -1 AndAlso (Selected_Z <= 0 OrElse map.map(Selected_Z - 1, kx, ky + 1).textureNum(komaway.Ceil) = -1) Then Return False
                 Return True
             Case komaway.XM
                 If Not (prCanMoveCheck2(kx, ky, komaway.XM) And prCanMoveCheck2(kx, ky - 1, komaway.XP)) Then Return False
-                If map.map(Selected_Z, kx, ky - 1).textureNum(0) = -1 AndAlso (Selected_Z <= 0 OrElse map.map(Selected_Z - 1, kx, ky - 1).textureNum(5) = -1) Then Return False
+                If map.map(Selected_Z, kx, ky - 1).textureNum(komaway.Floor) = -1 AndAlso (Selected_Z <= 0 OrElse map.map(Selected_Z - 1, kx, ky - 1).textureNum(komaway.Ceil) = -1) Then Return False
                 Return True
         End Select
     End Function
