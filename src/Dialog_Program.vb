@@ -46,8 +46,8 @@ Public Class Dialog_Program
     Private Sub 数値指定ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 数値指定ToolStripMenuItem.Click
         ' Val gives 0 for Cancel or for non-numeric input, so those cases fall to the error
         ' message. Inputs 1 to 5 map to z from 0 to 4, the same range the run loop covers.
-        Dim kut As Integer = CInt(Val(InputBox("何階のときにしますか？　数字のみで１～５で指定してください。", "")))
-        If kut > 0 AndAlso kut < 6 Then Sunipet_kai(kut - 1) Else MsgBox("Error")
+        Dim kai As Integer = CInt(Val(InputBox("何階のときにしますか？　数字のみで１～５で指定してください。", "")))
+        If kai > 0 AndAlso kai < 6 Then Sunipet_kai(kai - 1) Else MsgBox("Error")
     End Sub
 
     Public Sub Sunipet_kai(ByVal z As Integer)

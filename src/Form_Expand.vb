@@ -105,14 +105,14 @@ Public Class Form_Expand
 
         ' An onStep above 0 marks stairs, and its value is shown as a komaway name.
         If map.map(z, x, y).onStep > 0 Then
-            g.DrawString("階段： ->" & CType(CInt(map.map(z, x, y).onStep), komaway).ToString & "方面", Letter, Brushes.White, CSng(StartX + MassSize * 2), CSng(StartY + MassSize * 0.5))
+            g.DrawString("階段： ->" & CType(map.map(z, x, y).onStep, komaway).ToString & "方面", Letter, Brushes.White, CSng(StartX + MassSize * 2), CSng(StartY + MassSize * 0.5))
         End If
 
         ' The z > 0 check keeps z - 1 inside the array. Stairs in the cell below are shown as the
         ' way down.
         If z > 0 Then
             If map.map(z - 1, x, y).onStep > 0 Then
-                g.DrawString("下り： <-" & CType(CInt(map.map(z - 1, x, y).onStep), komaway).ToString & "逆方面", Letter, Brushes.White, CSng(StartX + MassSize * 2), CSng(StartY + MassSize * 3.5))
+                g.DrawString("下り： <-" & CType(map.map(z - 1, x, y).onStep, komaway).ToString & "逆方面", Letter, Brushes.White, CSng(StartX + MassSize * 2), CSng(StartY + MassSize * 3.5))
             End If
         End If
 

@@ -677,13 +677,13 @@ Partial Public Class Form_MainMap
     ''' prCanMove draws blue lines between the centres of connected cells.
     ''' </summary>
     Private Sub CanMoveMark(ByVal kx As Integer, ByVal ky As Integer)
-        Dim Sikei As New List(Of System.Drawing.Point)
-        Dim myzi As Single = 15 * Selected_Scale
+        Dim visited As New List(Of System.Drawing.Point)
+        Dim size As Single = 15 * Selected_Scale
         MakeBitmap()
 
         Using hGraph As Graphics = System.Drawing.Graphics.FromImage(img)
-            hGraph.FillRectangle(New SolidBrush(Color.FromArgb(128, 255, 0, 0)), myzi * kx, myzi * ky, myzi, myzi)
-            prCanMove(kx, ky, hGraph, Sikei)
+            hGraph.FillRectangle(New SolidBrush(Color.FromArgb(128, 255, 0, 0)), size * kx, size * ky, size, size)
+            prCanMove(kx, ky, hGraph, visited)
         End Using
         PictureBox1.Invalidate()
     End Sub
@@ -749,22 +749,22 @@ Partial Public Class Form_MainMap
         Else
             ar.Add(t)
         End If
-        Dim myzi As Single = 15 * Selected_Scale
+        Dim size As Single = 15 * Selected_Scale
 
         If prCanMoveCheck(kx, ky, komaway.ZP) Then
-            g.DrawLine(New Pen(Color.FromArgb(128, 0, 100, 255), Selected_Scale * 15 / 4), kx * myzi + myzi / 2, ky * myzi + myzi / 2, (kx + 1) * myzi + myzi / 2, (ky + 0) * myzi + myzi / 2)
+            g.DrawLine(New Pen(Color.FromArgb(128, 0, 100, 255), Selected_Scale * 15 / 4), kx * size + size / 2, ky * size + size / 2, (kx + 1) * size + size / 2, (ky + 0) * size + size / 2)
             prCanMove(kx + 1, ky, g, ar)
         End If
         If prCanMoveCheck(kx, ky, komaway.ZM) Then
-            g.DrawLine(New Pen(Color.FromArgb(128, 0, 100, 255), Selected_Scale * 15 / 4), kx * myzi + myzi / 2, ky * myzi + myzi / 2, (kx - 1) * myzi + myzi / 2, (ky + 0) * myzi + myzi / 2)
+            g.DrawLine(New Pen(Color.FromArgb(128, 0, 100, 255), Selected_Scale * 15 / 4), kx * size + size / 2, ky * size + size / 2, (kx - 1) * size + size / 2, (ky + 0) * size + size / 2)
             prCanMove(kx - 1, ky, g, ar)
         End If
         If prCanMoveCheck(kx, ky, komaway.XP) Then
-            g.DrawLine(New Pen(Color.FromArgb(128, 0, 100, 255), Selected_Scale * 15 / 4), kx * myzi + myzi / 2, ky * myzi + myzi / 2, (kx + 0) * myzi + myzi / 2, (ky + 1) * myzi + myzi / 2)
+            g.DrawLine(New Pen(Color.FromArgb(128, 0, 100, 255), Selected_Scale * 15 / 4), kx * size + size / 2, ky * size + size / 2, (kx + 0) * size + size / 2, (ky + 1) * size + size / 2)
             prCanMove(kx, ky + 1, g, ar)
         End If
         If prCanMoveCheck(kx, ky, komaway.XM) Then
-            g.DrawLine(New Pen(Color.FromArgb(128, 0, 100, 255), Selected_Scale * 15 / 4), kx * myzi + myzi / 2, ky * myzi + myzi / 2, (kx + 0) * myzi + myzi / 2, (ky - 1) * myzi + myzi / 2)
+            g.DrawLine(New Pen(Color.FromArgb(128, 0, 100, 255), Selected_Scale * 15 / 4), kx * size + size / 2, ky * size + size / 2, (kx + 0) * size + size / 2, (ky - 1) * size + size / 2)
             prCanMove(kx, ky - 1, g, ar)
         End If
     End Function
