@@ -1,4 +1,4 @@
-''' <summary>Jobs 19 and 20: editing in 展開図 and セット管理.</summary>
+''' <summary>Editing in 展開図 and セット管理.</summary>
 Public Class ExpandSetTests
     <SetUp()> Public Sub Open()
         NewMap()

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Jobs 2 to 7: new, open, save, close, open folder, the window menu.</summary>
+''' <summary>New, open, save, close, open folder, the window menu.</summary>
 Public Class FileTests
     <TearDown()> Public Sub Done()
         AllAnswered()

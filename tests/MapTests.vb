@@ -1,4 +1,4 @@
-''' <summary>Jobs 8 to 14 and 17: the map window and the toolbox's tools.</summary>
+''' <summary>The map window and the toolbox's tools.</summary>
 Public Class MapTests
     Private mm As Form_MainMap
     Private tools As Form_CommandSelect

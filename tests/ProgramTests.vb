@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Jobs 15 and 16: 塗りつぶし and プログラミング, both run by Dialog_Program.</summary>
+''' <summary>塗りつぶし and プログラミング, both run by Dialog_Program.</summary>
 Public Class ProgramTests
     <SetUp()> Public Sub Open()
         NewMap()

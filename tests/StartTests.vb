@@ -1,7 +1,7 @@
 <Assembly: Apartment(Threading.ApartmentState.STA)>
 
 Public Class StartTests
-    ''' <summary>Job 1: the main window comes up as My.Application makes it, in its stored place.</summary>
+    ''' <summary>The main window comes up as My.Application makes it, in its stored place.</summary>
     <Test()> Public Sub MainWindowOpensWithFileMenuAndStoredPlace()
         F.MdiForm.Dispose()
         Global.DrawDungeonMapEditer.My.MySettings.Default.Window_MAIN = New Rectangle(40, 30, 600, 400)

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Job 18: テクスチャ管理.</summary>
+''' <summary>テクスチャ管理.</summary>
 Public Class TextureTests
     Private t As Form_Texture
     Private folder As String
