@@ -9,12 +9,9 @@ Public Class ExpandSetTests
         AllAnswered()
     End Sub
 
-    ''' <summary>Clicks the middle of square (sx, sy) of the net.</summary>
     Private Sub ClickNet(ByVal sx As Integer, ByVal sy As Integer, ByVal button As MouseButtons)
-        Dim pb As PictureBox = F.Form_Expand.PictureBox1
-        Dim mass As Integer = CInt(Math.Min(pb.Width, pb.Height) / 4)
-        Dim x0 As Integer = CInt(Math.Max(pb.Width - pb.Height, 0) / 2), y0 As Integer = CInt(Math.Max(pb.Height - pb.Width, 0) / 2)
-        Mouse(pb, "OnMouseClick", x0 + mass * sx + mass \ 2, y0 + mass * sy + mass \ 2, button)
+        Dim p As Point = NetCentre(sx, sy)
+        Mouse(F.Form_Expand.PictureBox1, "OnMouseClick", p.X, p.Y, button)
     End Sub
 
     <Test()> Public Sub NetClicksSetAndClearTheFacesOfTheLockedCell()

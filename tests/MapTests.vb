@@ -52,15 +52,14 @@ Public Class MapTests
         Drag(MouseButtons.None, New Point(8, 8))
         Assert.AreEqual(New Point(3, 4), New Point(mm.Selected_X, mm.Selected_Y))
         Dim pb As PictureBox = F.Form_Expand.PictureBox1
-        Dim mass As Integer = CInt(Math.Min(pb.Width, pb.Height) / 4)
-        Dim sx As Integer = CInt(Math.Max(pb.Width - pb.Height, 0) / 2), sy As Integer = CInt(Math.Max(pb.Height - pb.Width, 0) / 2)
+        Dim floor As Point = NetCentre(1, 2), ceil As Point = NetCentre(1, 0), zp As Point = NetCentre(2, 2)
         Using b As New Bitmap(pb.Width, pb.Height)
             Using g As Graphics = Graphics.FromImage(b)
                 F.Form_Expand.ShowExpand(g)
             End Using
-            Assert.AreEqual(Color.Blue.ToArgb(), b.GetPixel(sx + mass * 3 \ 2, sy + mass * 5 \ 2).ToArgb())
-            Assert.AreEqual(Color.Red.ToArgb(), b.GetPixel(sx + mass * 3 \ 2, sy + mass \ 2).ToArgb())
-            Assert.AreEqual(Color.Black.ToArgb(), b.GetPixel(sx + mass * 5 \ 2, sy + mass * 5 \ 2).ToArgb())
+            Assert.AreEqual(Color.Blue.ToArgb(), b.GetPixel(floor.X, floor.Y).ToArgb())
+            Assert.AreEqual(Color.Red.ToArgb(), b.GetPixel(ceil.X, ceil.Y).ToArgb())
+            Assert.AreEqual(Color.Black.ToArgb(), b.GetPixel(zp.X, zp.Y).ToArgb())
         End Using
         ClickCell(3, 4, MouseButtons.Right)
         Assert.IsFalse(mm.SelectPointerStop)

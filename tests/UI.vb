@@ -104,6 +104,13 @@ Public Module UI
         Mouse(F.Form_MainMap.PictureBox1, "OnMouseClick", x * 15 + 7, y * 15 + 7, button)
     End Sub
 
+    ''' <summary>The middle of square (sx, sy) of the net in 立方展開図表示.</summary>
+    Public Function NetCentre(ByVal sx As Integer, ByVal sy As Integer) As Point
+        Dim pb As PictureBox = F.Form_Expand.PictureBox1
+        Dim mass As Integer = CInt(Math.Min(pb.Width, pb.Height) / 4)
+        Return New Point(CInt(Math.Max(pb.Width - pb.Height, 0) / 2) + mass * sx + mass \ 2, CInt(Math.Max(pb.Height - pb.Width, 0) / 2) + mass * sy + mass \ 2)
+    End Function
+
     ''' <summary>A folder with two images, red.png and blue.png.</summary>
     Public Function ImageFolder() As String
         Dim d As String = Path.Combine(Path.GetTempPath(), "ddm" & Guid.NewGuid().ToString("N"))
